@@ -1,0 +1,4 @@
+Partial Class FormPrincipal
+    Inherits System.Windows.Forms.Form
+
+End Class
