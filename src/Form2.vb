@@ -6,11 +6,11 @@ Public Class Form2
         Me.Text = "ImagesMixer " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor
 
         ' Sits flush left and ends 10 pixels above the working area's bottom; e.g. area 1920x1040
-        ' and Form1 800x600 give Top 430, Width 1110, Height 610.
-        Me.Top = (Screen.PrimaryScreen.WorkingArea.Height - Form1.Height - 10)
+        ' and FormPrincipal 800x600 give Top 430, Width 1110, Height 610.
+        Me.Top = (Screen.PrimaryScreen.WorkingArea.Height - FormPrincipal.Height - 10)
         Me.Left = 0
-        Me.Width = (Screen.PrimaryScreen.WorkingArea.Width - Form1.Width - 10)
-        Me.Height = (Form1.Height + 10)
+        Me.Width = (Screen.PrimaryScreen.WorkingArea.Width - FormPrincipal.Width - 10)
+        Me.Height = (FormPrincipal.Height + 10)
 
         PictureBox_Gif.Width = Me.Width - 15
         PictureBox_Gif.Height = Me.Height - 60

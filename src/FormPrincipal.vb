@@ -107,7 +107,7 @@ Partial Public Class FormPrincipal
             If .OutputDir = "" Then
                 ' This only runs on the first start. After that, the saved output folder is reused
                 ' and its subfolders hang under it.
-                .OutputDir = Good_DIR(My.Computer.FileSystem.SpecialDirectories.MyPictures + "\ImagesMixer")
+                .OutputDir = Good_DIR(My.Computer.FileSystem.SpecialDirectories.MyPictures + IO.Path.DirectorySeparatorChar + "ImagesMixer")
                 .Old_OutputDir = My.Settings.OutputDir
                 .Save()
             End If
@@ -126,10 +126,10 @@ Partial Public Class FormPrincipal
             Creation_repertoire(Repertoire_filters)
             ' The filters and logos shipped next to the executable are copied into the user's
             ' folders, after those folders are created.
-            Copie_fichiers(exedir + "filters\", Repertoire_filters)
+            Copie_fichiers(Good_DIR(exedir + "filters"), Repertoire_filters)
 
             Creation_repertoire(Repertoire_logo)
-            Copie_fichiers(exedir + "Logo\", Repertoire_logo)
+            Copie_fichiers(Good_DIR(exedir + "Logo"), Repertoire_logo)
 
             Creation_repertoire(Repertoire_out)
             Creation_repertoire(Repertoire_gif)

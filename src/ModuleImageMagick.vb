@@ -856,7 +856,7 @@ Module ModuleImageMagick
     Private Sub Exec_ImageMagick_filigrane(ByVal prog As String, ByVal Arguments As String)
         Dim myP As New Process()
         myP.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
-        myP.StartInfo.FileName = exedir & "App\" & prog
+        myP.StartInfo.FileName = Good_DIR(exedir & "App") & prog
         myP.StartInfo.Arguments = Arguments
         myP.Start()
         myP.WaitForExit()

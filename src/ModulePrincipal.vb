@@ -284,12 +284,12 @@ Module ModulePrincipal
     End Sub
 
     ''' <summary>
-    ''' Adds a trailing backslash when there is none: "C:\out" becomes "C:\out\", while "C:\out\" is
-    ''' returned unchanged. Nothing throws.
+    ''' Adds a trailing separator when there is none: "C:\out" becomes "C:\out\" on Windows, while
+    ''' "C:\out\" is returned unchanged. Nothing throws.
     ''' </summary>
     Function Good_DIR(ByVal ipath As String) As String
-        If Not ipath.EndsWith("\") Then
-            Return (ipath & "\")
+        If Not ipath.EndsWith(IO.Path.DirectorySeparatorChar) Then
+            Return (ipath & IO.Path.DirectorySeparatorChar)
         Else
             Return (ipath)
         End If
