@@ -334,7 +334,7 @@ Partial Public Class FormPrincipal
             .cmb_convertir = 3
 
             .b_redimentionner = True
-            NumericUpDown_Redim.Value = 800
+            .val_redimentionner = 800
 
             .b_renommer = False
             .b_effect = False
@@ -381,7 +381,7 @@ Partial Public Class FormPrincipal
             .cmb_convertir = 3
 
             .b_redimentionner = True
-            NumericUpDown_Redim.Value = 800
+            .val_redimentionner = 800
 
             .b_renommer = False
             .b_effect = False
@@ -423,7 +423,7 @@ Partial Public Class FormPrincipal
             .cmb_convertir = 3
 
             .b_redimentionner = True
-            NumericUpDown_Redim.Value = 800
+            .val_redimentionner = 800
             .b_renommer = False
 
             .b_effect = True
@@ -483,7 +483,7 @@ Partial Public Class FormPrincipal
             .Transparence_filigrane = 4
             .Filigrane_Size = 4
 
-            repertoire = Good_DIR(Repertoire_des + "Watermark")
+            repertoire = Good_DIR(Repertoire_des + "Logo")
 
             fichier = Premier_fichier_repertoire(repertoire, "*.png")
 
@@ -757,8 +757,9 @@ Partial Public Class FormPrincipal
     End Sub
 
     ''' <summary>
-    ''' Unlike the other options, this uses SelectedIndexChanged, which also fires when the index is
-    ''' set from code.
+    ''' Unlike the other options, the saving uses SelectedIndexChanged, which also fires when the
+    ''' index is set from code; the switch to the custom profile is on Click, so loading a profile
+    ''' keeps its menu ticked.
     ''' </summary>
     Private Sub ComboBox_Effect_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_Effect.SelectedIndexChanged
 
@@ -767,12 +768,12 @@ Partial Public Class FormPrincipal
             .Save()
         End With
 
-        Profil_Perso()
-
-
     End Sub
 
     Private Sub ComboBox_Effect_Click(sender As Object, e As EventArgs) Handles ComboBox_Effect.Click
+
+        Profil_Perso()
+
     End Sub
 
     Private Sub CheckBox_Redim_Click(sender As Object, e As EventArgs) Handles CheckBox_Redim.Click

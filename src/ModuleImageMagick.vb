@@ -110,15 +110,14 @@ Module ModuleImageMagick
 
                 ' Each call attaches the handler again and Clear_Lv_Afficher detaches one, so the
                 ' two calls should stay paired or each row is built more than once per request.
+                ' add retrieve virtual event (before the size, which may already ask for rows)
+                AddHandler Lv.RetrieveVirtualItem, _
+                AddressOf OnRetriveVirtualItem
                 Lv.VirtualMode = True
                 ' Length - 1 leaves out the empty trailing slot that Memoriser_traitement always
                 ' keeps. With 3 queued commands the array holds 4 elements and the list shows 3
                 ' rows.
                 Lv.VirtualListSize = tb_imagemagick.Length - 1
-
-                ' add retrieve virtual event
-                AddHandler Lv.RetrieveVirtualItem, _
-                AddressOf OnRetriveVirtualItem
 
                 Lv.ResumeLayout()
             End If
