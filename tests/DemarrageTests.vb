@@ -18,7 +18,21 @@ Public Class DemarrageTests
                 Assert.Equal(langue, ImagesMixer.My.Settings.Choix_lang)
                 Assert.Equal(If(langue = "fr", "Lancer le traitement", "Start processing"), f.Button_Mixer.Text)
                 Assert.Equal(lang(20), f.ToolStripStatusLabel_nb.Text)
+            End Sub,
+            Sub() ImagesMixer.My.Settings.OutputDir = "")
+    End Sub
+
+    <Fact>
+    Public Sub Trentieme_demarrage_remet_le_compteur_a_zero()
+        Fenetre.Executer(
+            Sub(f) Assert.Equal(0, ImagesMixer.My.Settings.Nb_Don),
+            Sub()
+                ImagesMixer.My.Settings.Nb_Don = 30
+                ' Sous Mono, l'ouverture de la page d'aide se solde par un message
+                Fenetre.Repondre(DialogResult.OK)
             End Sub)
+        ImagesMixer.My.Settings.Reload()
+        Assert.Equal(1, ImagesMixer.My.Settings.Nb_Don)
     End Sub
 
     <Fact>
@@ -29,8 +43,9 @@ Public Class DemarrageTests
                 Application.DoEvents()
                 Dim a = ImagesMixer.My.MyProject.Forms.AboutBox
                 Assert.True(a.Visible)
+                Assert.Equal(lang(24), a.Text)
                 Assert.Equal("ImagesMixer", a.Label_Produit.Text)
-                Assert.Contains("1.0.0", a.Label_Version.Text)
+                Assert.Contains(ImagesMixer.My.Application.Info.Version.ToString, a.Label_Version.Text)
                 Assert.Equal(lang(25), a.Label_Description.Text)
                 a.Button_OK.PerformClick()
                 Application.DoEvents()
