@@ -396,7 +396,7 @@ Partial Public Class FormPrincipal
             Button_Mixer.BackgroundImage = My.Resources.ok
             Button_Mixer.Text = lang(43)
             Timer1.Enabled = False
-            MsgBox(ex.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -503,7 +503,7 @@ Partial Public Class FormPrincipal
 
         Catch ex As Exception
             Premier_fichier_repertoire = Nothing
-            MsgBox(ex.ToString())
+            MsgBox(ex.Message)
         End Try
     End Function
 
@@ -588,7 +588,7 @@ Partial Public Class FormPrincipal
 
 
         Catch ex As Exception
-            MsgBox(ex.ToString())
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -620,7 +620,7 @@ Partial Public Class FormPrincipal
                 End With
             End If
         Catch ex As Exception
-            MsgBox(ex.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -279,7 +279,7 @@ Module ModulePrincipal
             ' CreateDirectory also creates any missing parent folders.
             IO.Directory.CreateDirectory(ipath)
         Catch ex As Exception
-            MsgBox(ex.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -402,7 +402,7 @@ Module ModulePrincipal
                 MsgBox("Missing Image ! " & tb_imagemagick(id).source_image)
             End If
         Catch ex As Exception
-            MsgBox(ex.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -478,7 +478,7 @@ Module ModulePrincipal
             ' Close only releases the handle; the launched program keeps running.
             newProcess.Close()
         Catch ex As Exception
-            MsgBox(ex.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
