@@ -50,6 +50,8 @@ Module Fenetre
     ''' Répond aux prochaines fenêtres modales (questions, choix de dossier) comme le bouton qui rend ce
     ''' résultat : le résultat est posé et la fenêtre fermée.
     ''' </summary>
+    Public Reponses As Integer
+
     Sub Repondre(resultat As DialogResult, Optional fois As Integer = 1)
         Dim minuteur As New Windows.Forms.Timer With {.Interval = 300}
         AddHandler minuteur.Tick,
@@ -57,6 +59,7 @@ Module Fenetre
                 For Each fm As Form In Application.OpenForms
                     If fm.Modal Then
                         fois -= 1
+                        Reponses += 1
                         If fois = 0 Then minuteur.Stop()
                         fm.DialogResult = resultat
                         fm.Close()
