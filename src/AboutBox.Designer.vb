@@ -52,7 +52,6 @@ Partial Class AboutBox
         '
         'Button_OK
         '
-        Me.Button_OK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Button_OK.Location = New System.Drawing.Point(297, 132)
         Me.Button_OK.Name = "Button_OK"
         Me.Button_OK.Size = New System.Drawing.Size(75, 23)

@@ -355,7 +355,7 @@ Partial Public Class FormPrincipal
                 ' The unrotated logo is found by swapping the folder segment, e.g.
                 ' C:\a\Logo_45\x.png becomes C:\a\Logo\x.png. Replace is case-sensitive here, and
                 ' a path without "\Logo_45\" is returned unchanged.
-                .img_Logo = Replace(.img_Logo_45, Good_DIR(IO.Path.DirectorySeparatorChar & "Logo_45"), Good_DIR(IO.Path.DirectorySeparatorChar & "Logo"))
+                .img_Logo = Replace(.img_Logo_45, IO.Path.DirectorySeparatorChar & "Logo_45" & IO.Path.DirectorySeparatorChar, IO.Path.DirectorySeparatorChar & "Logo" & IO.Path.DirectorySeparatorChar)
                 Afficher_Miniature_filigrane(.img_Logo)
             End If
         End With
