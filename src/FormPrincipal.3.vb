@@ -536,11 +536,15 @@ Partial Public Class FormPrincipal
                         ModulePrincipal.Exec_ImageMagick(i_tmp)
                         With ListView_Traitement
                             ' Highlights and scrolls to the step just started. The selection is
-                            ' then cleared so only focus marks it.
+                            ' then cleared so only focus marks it. A failed scroll (Mono, list
+                            ' with almost no height) is ignored so the step is not run again.
                             .Items(i_tmp).Focused = True
                             .Items(i_tmp).Selected = True
                             .Select()
-                            .EnsureVisible(i_tmp)
+                            Try
+                                .EnsureVisible(i_tmp)
+                            Catch ex As Exception
+                            End Try
                             .Items(i_tmp).Selected = False
                         End With
                         i_tmp += 1

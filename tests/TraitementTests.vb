@@ -95,6 +95,30 @@ Public Class TraitementTests
     End Sub
 
     <Fact>
+    Public Sub Second_traitement_long_en_affichage_normal()
+        Fenetre.Executer(
+            Sub(f)
+                f.Menu_options_normal.PerformClick()
+                Choisir(f, Essais.Deux_images())
+                Assert.Equal(1, Lancer(f))
+                ' onze étapes : la liste de la file, presque sans hauteur, doit défiler
+                ImagesMixer.My.Settings.img_Logo = Path.Combine(Repertoire_logo, "logo.png")
+                f.CheckBox_Filigrane.Checked = True
+                Fenetre.Appeler(f, "CheckBox_Filigrane_Click", f.CheckBox_Filigrane, EventArgs.Empty)
+                f.CheckBox_Redim.Checked = False
+                f.CheckBox_Renommer.Checked = True
+                f.TextBox_Renommer.Text = "vac_"
+                f.CheckBox_Effect.Checked = True
+                f.CheckBox_AnimGIF.Checked = True
+                ' deux questions ; une boîte d'erreur à chaque étape rejouée les ferait dépasser
+                Assert.Equal(2, Lancer(f, Integer.MaxValue))
+                Assert.Equal({"vac_001.jpg", "vac_002.jpg"}, Directory.GetFiles(Repertoire_out, "vac_*").Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x))
+                Assert.Single(Directory.GetFiles(Repertoire_gif))
+                Assert.Equal(lang(43), f.Button_Mixer.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Non_annule_et_extension_choisie_par_la_conversion()
         Fenetre.Executer(
             Sub(f)
