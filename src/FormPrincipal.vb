@@ -731,7 +731,7 @@ Partial Public Class FormPrincipal
     Private Sub ComboBox_Convertir_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_Convertir.SelectedIndexChanged
     End Sub
 
-    Private Sub ComboBox_Convertir_Click(sender As Object, e As EventArgs) Handles ComboBox_Convertir.Click
+    Private Sub ComboBox_Convertir_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox_Convertir.SelectionChangeCommitted
 
         With My.Settings
             .cmb_convertir = ComboBox_Convertir.SelectedIndex
@@ -758,8 +758,8 @@ Partial Public Class FormPrincipal
 
     ''' <summary>
     ''' Unlike the other options, the saving uses SelectedIndexChanged, which also fires when the
-    ''' index is set from code; the switch to the custom profile is on Click, so loading a profile
-    ''' keeps its menu ticked.
+    ''' index is set from code; the switch to the custom profile is on SelectionChangeCommitted,
+    ''' raised by a user's pick only, so loading a profile keeps its menu ticked.
     ''' </summary>
     Private Sub ComboBox_Effect_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_Effect.SelectedIndexChanged
 
@@ -770,7 +770,7 @@ Partial Public Class FormPrincipal
 
     End Sub
 
-    Private Sub ComboBox_Effect_Click(sender As Object, e As EventArgs) Handles ComboBox_Effect.Click
+    Private Sub ComboBox_Effect_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox_Effect.SelectionChangeCommitted
 
         Profil_Perso()
 

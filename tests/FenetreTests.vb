@@ -126,6 +126,28 @@ Public Class FenetreTests
     End Sub
 
     <Fact>
+    Public Sub Listes_restent_ouvertes_et_le_choix_passe_en_personnalise()
+        Fenetre.Executer(
+            Sub(f)
+                For Each liste In {f.ComboBox_Convertir, f.ComboBox_Effect}
+                    f.Menu_Profils_Cartoon.PerformClick()
+                    ' Mono lève Click à l'appui, avant que la liste ne s'ouvre
+                    liste.Focus()
+                    liste.DroppedDown = True
+                    Fenetre.Appeler(liste, "OnClick", EventArgs.Empty)
+                    Assert.True(liste.DroppedDown And f.Menu_Profils_Cartoon.Checked)
+                    ' le choix est enregistré aussitôt et passe au profil Personnalisé
+                    liste.SelectedIndex = 1
+                    Fenetre.Appeler(liste, "OnSelectionChangeCommitted", EventArgs.Empty)
+                    liste.DroppedDown = False
+                    ImagesMixer.My.Settings.Reload()
+                    Assert.Equal(1, If(liste Is f.ComboBox_Convertir, ImagesMixer.My.Settings.cmb_convertir, ImagesMixer.My.Settings.cmb_effect))
+                    Assert.True(f.Menu_Profils_Personnalise.Checked)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Profil_enregistre_releve_une_taille_sous_100_et_coche_son_menu()
         Fenetre.Executer(
             Sub(f)
