@@ -19,8 +19,11 @@ Partial Public Class FormPrincipal
             Dim img_out As String = Ipath(0)
 
             If File.Exists(img_out) Then    ' L'image existe sur le disque
-                ' FromFile keeps the file open for as long as this image is displayed.
+                ' FromFile keeps the file open for as long as this image is displayed; the
+                ' previous one is released once replaced.
+                Dim ancienne As Image = PictureBox_image_traitement.BackgroundImage
                 PictureBox_image_traitement.BackgroundImage = Image.FromFile(img_out)
+                If ancienne IsNot Nothing Then ancienne.Dispose()
                 width = PictureBox_image_traitement.BackgroundImage.Width
                 height = PictureBox_image_traitement.BackgroundImage.Height
 
@@ -46,8 +49,10 @@ Partial Public Class FormPrincipal
                     ' image or from the fallback resource. The filter file must be reworked before
                     ' it is loaded below so the thumbnail shows the new size.
                     Deformer_Image_Filtre(My.Settings.img_Filtre, width & "x" & height)
-                    ' Affichage du filtre ds 1er cadre
+                    ' Affichage du filtre ds 1er cadre (l'image précédente est libérée)
+                    Dim ancien_filtre As Image = PictureBox_Filtre.Image
                     PictureBox_Filtre.Image = Image.FromFile(My.Settings.img_Filtre)
+                    ancien_filtre.Dispose()
                     PictureBox_Filtre.SizeMode = PictureBoxSizeMode.StretchImage
 
                     TB_Filtre.Enabled = True
@@ -220,11 +225,10 @@ Partial Public Class FormPrincipal
             If File.Exists(nomfichier) And Extention_OK(nomfichier) Then
                 PictureBox_Logo.SizeMode = PictureBoxSizeMode.Zoom
 
-                Dim stream As New FileStream(nomfichier, FileMode.Open)
+                ' Le fichier est lu en mémoire : il n'est pas verrouillé, il peut être utilisé par d'autres applications pendant que l'image sera affichée.
+                ' Le flux en mémoire reste ouvert tant que l'image vit, comme GDI+ le demande.
+                Dim stream As New MemoryStream(File.ReadAllBytes(nomfichier))
                 PictureBox_Logo.Image = Image.FromStream(stream)
-
-                ' Libère les ressources : le fichier n'est alors plus verrouillé, il peut être utilisé par d'autres applications pendant que l'image sera affichée
-                stream.Dispose()
 
                 ' Appel sub création image et sauvegarde
                 With My.Settings
@@ -460,19 +464,19 @@ Partial Public Class FormPrincipal
         Dim cpt2 As Integer
         ' Each loop is limited to 5 kill attempts so a process that does not end cannot hang the
         ' click.
-        Do Until Nb_processus("convert.exe") <= 0 Or cpt2 >= 5
-            Tuer_processus("convert.exe")
+        Do Until Nb_processus("convert") <= 0 Or cpt2 >= 5
+            Tuer_processus("convert")
             cpt2 += 1
         Loop
         cpt2 = 0
         Do Until Nb_processus("composite") <= 0 Or cpt2 >= 5
-            Tuer_processus("composite.exe")
+            Tuer_processus("composite")
             cpt2 += 1
         Loop
 
         cpt2 = 0
-        Do Until Nb_processus("mogirify") <= 0 Or cpt2 >= 5
-            Tuer_processus("mogrify.exe")
+        Do Until Nb_processus("mogrify") <= 0 Or cpt2 >= 5
+            Tuer_processus("mogrify")
             cpt2 += 1
         Loop
 
@@ -496,7 +500,7 @@ Partial Public Class FormPrincipal
             .Img_digit_start = NumericUpDown_Start_Digit.Value
             .Temps_AnimGIF = Delay_AnimGIF.Value
             .Filigrane_Size = TB_Taille.Value
-            Me.Opacity = TB_Opacity.Value
+            .Transparence_filigrane = TB_Opacity.Value
             .cmb_filigrane = ComboBox_Filigrane.SelectedIndex
             .Save()
         End With

@@ -61,9 +61,9 @@ Partial Public Class FormPrincipal
                         Changer_output_directory()
                     End If
                 End If
-                ' b_stop is True here when the folder dialog was cancelled.
+                ' b_stop is True here when the folder dialog was cancelled: the idle UI comes back.
                 If b_stop = True Then
-
+                    Fin_Traitement()
                 Else
 
 
@@ -395,6 +395,7 @@ Partial Public Class FormPrincipal
             Me.Cursor = Cursors.Default
             Button_Mixer.BackgroundImage = My.Resources.ok
             Button_Mixer.Text = lang(43)
+            Button_Select.Enabled = True
             Timer1.Enabled = False
             MsgBox(ex.Message)
         End Try
@@ -513,13 +514,13 @@ Partial Public Class FormPrincipal
         Dim nb_composite As Integer
         Dim nb_mogrify As Integer
         Dim nb_total As Integer
-        Dim nb_attente As Integer
         Try
 
-            ' Static, so the queue position survives between ticks. It is reset to 0 when the
-            ' queue ends.
+            ' Static, so the queue position and the wait count survive between ticks. The
+            ' position is reset to 0 when the queue ends.
             Static i_tmp As Integer = 0
             Static compteur_Tick As Integer
+            Static nb_attente As Integer
 
             If bb_imagemagick = True Then
                 compteur_Tick += 1
@@ -611,8 +612,11 @@ Partial Public Class FormPrincipal
                     Dim Height As Integer = .Height
 
 
-                    ' Image.FromFile keeps the GIF file locked while the image is displayed.
+                    ' Image.FromFile keeps the GIF file locked while the image is displayed; the
+                    ' previous preview is released once replaced.
+                    Dim ancienne As Image = .Image
                     .Image = Image.FromFile(img)
+                    If ancienne IsNot Nothing Then ancienne.Dispose()
                     ' Smaller than the box in both dimensions is shown at full size, centred.
                     ' Otherwise Zoom scales it to fit and keeps the ratio. Example: in a 400x300
                     ' box, 200x150 is centred and 800x600 is zoomed.

@@ -183,7 +183,7 @@ Partial Public Class FormPrincipal
             .Img_digit_start = NumericUpDown_Start_Digit.Value
             .Temps_AnimGIF = Delay_AnimGIF.Value
             .Filigrane_Size = TB_Taille.Value
-            Me.Opacity = TB_Opacity.Value
+            .Transparence_filigrane = TB_Opacity.Value
             .cmb_filigrane = ComboBox_Filigrane.SelectedIndex
 
             .Save() 'Sauvegarde de la config dans un fichier
@@ -899,6 +899,7 @@ Partial Public Class FormPrincipal
             bmp2 = New Bitmap(Nlargeur, Nhauteur)
             graph1 = Graphics.FromImage(bmp2)
             graph1.DrawImage(bmp1, 0, 0, Nlargeur, Nhauteur)
+            graph1.Dispose()
 
             FormImage.PictureBox2.Left = 5
             FormImage.PictureBox2.Top = 5
@@ -908,7 +909,7 @@ Partial Public Class FormPrincipal
             FormImage.PictureBox2.Image = bmp2
             FormImage.PictureBox2.Image.Save(FichierDestination, System.Drawing.Imaging.ImageFormat.Png)
 
-            bmp1 = Nothing
+            bmp1.Dispose()
             bmp2 = Nothing
 
 
@@ -916,6 +917,8 @@ Partial Public Class FormPrincipal
             FormImage.PictureBox2.Image.Dispose()
 
         Catch ex As Exception
+            ' Libère aussi l'image source, qui verrouillerait son fichier
+            If FormImage.PictureBox1.Image IsNot Nothing Then FormImage.PictureBox1.Image.Dispose()
             MsgBox(ex.Message)
         End Try
 
@@ -942,7 +945,10 @@ Partial Public Class FormPrincipal
             If IO.File.Exists(Filtre) Then
 
                 PictureBox_image_traitement.SizeMode = PictureBoxSizeMode.AutoSize
+                ' L'aperçu précédent est libéré une fois remplacé
+                Dim ancienne As Image = PictureBox_image_traitement.Image
                 PictureBox_image_traitement.Image = Image.FromFile(Filtre)
+                If ancienne IsNot Nothing Then ancienne.Dispose()
 
                 Dimension = Split(Size, "x")
                 Nlargeur = Dimension(0)
@@ -952,13 +958,17 @@ Partial Public Class FormPrincipal
                 bmp2 = New Bitmap(Nlargeur, Nhauteur)
                 graph1 = Graphics.FromImage(bmp2)
                 graph1.DrawImage(bmp1, 0, 0, Nlargeur, Nhauteur)
+                graph1.Dispose()
 
                 PictureBox_image_traitement.SizeMode = PictureBoxSizeMode.Zoom
                 PictureBox_image_traitement.Width = Nlargeur
                 PictureBox_image_traitement.Height = Nhauteur
+                ancienne = PictureBox_image_traitement.Image
                 PictureBox_image_traitement.Image = bmp2
 
-                bmp1 = Nothing
+                ' L'image lue dans le fichier du filtre et sa copie sont libérées
+                ancienne.Dispose()
+                bmp1.Dispose()
                 bmp2 = Nothing
 
             End If

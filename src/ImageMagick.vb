@@ -268,8 +268,9 @@ Module ImageMagick
             ' -delay is in hundredths of a second per frame and -loop 0 repeats forever. Every
             ' file in Repertoire ending in ext_img becomes a frame.
             image_convert("-delay " & delay & " -loop 0 """ & Repertoire & "*" & ext_img & """ """ & Repertoire & fich & """")
-            ' Only .jpg files are removed, whatever ext_img is.
-            Effacer_repertoire(Repertoire, "*.jpg")
+            ' Only .jpg files are removed, whatever ext_img is, and only once the GIF exists: a
+            ' queued or failed conversion still needs its frames.
+            If IO.File.Exists(Repertoire & fich) Then Effacer_repertoire(Repertoire, "*.jpg")
             Fich_Anim_Gif = Repertoire & fich
         Catch exp As Exception
             MsgBox(exp.Message)
@@ -289,7 +290,7 @@ Module ImageMagick
     End Sub
     Public Sub Image_size(ByVal Source_path As String, ByVal W As Integer, ByVal H As Integer, ByVal DestinationPath As String)
         image_convert("""" & Source_path & """ " & _
-                      "-size " & W & "x" & H & " """ & _
+                      "-resize " & W & "x" & H & " """ & _
                       DestinationPath & """")
     End Sub
 
@@ -313,6 +314,7 @@ Module ImageMagick
             Dim bmpout As New System.Drawing.Bitmap(Firstwidth, FirstHeight)
             Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmpout)
             g.DrawImage(bmp, 0, 0, Firstwidth, FirstHeight)
+            g.Dispose()
 
             With Form3.PictureBox2
                 .Left = 5
@@ -323,7 +325,7 @@ Module ImageMagick
                 .Image = bmpout
                 .Image.Save(FichierDestination, System.Drawing.Imaging.ImageFormat.Png)
             End With
-            bmp = Nothing
+            bmp.Dispose()
             bmpout = Nothing
             With Form3.PictureBox1
                 .Image.Dispose()

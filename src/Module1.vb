@@ -27,8 +27,8 @@ Module Module1
 
     Public Function Good_DIR(ByVal ipath As String) As String
 
-        Replace(ipath, "/", car_sep)
-        Replace(ipath, "\", car_sep)
+        ipath = Replace(ipath, "/", car_sep)
+        ipath = Replace(ipath, "\", car_sep)
 
         If ipath.EndsWith(car_sep) = False Then
             ' Ensures exactly one trailing separator, e.g. "C:\out" gives "C:\out\".
@@ -80,7 +80,8 @@ Module Module1
 
     ''' <summary>
     ''' Runs one queued command per call and blocks until it exits, so queued commands always run
-    ''' one after another. The queue is 1-based and slot 0 is never used.
+    ''' one after another. The queue is 1-based and slot 0 is never used; an entry without a
+    ''' program is reported and dropped like a run one.
     ''' </summary>
     Public Sub exec_ImageMagick()
 
@@ -88,7 +89,7 @@ Module Module1
             ' An empty queue does nothing.
             If (nb_imagemagick > 0) Then
 
-                If tb_imagemagick(nb_imagemagick).prog <> Nothing Then
+                If tb_imagemagick(1).prog <> Nothing Then
                     Dim cp As New Process
 
                     cp.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -101,16 +102,16 @@ Module Module1
 
                     Form4.txt_debug.Text &= vbCrLf & tb_imagemagick(1).prog & " " & tb_imagemagick(1).arguments
 
-                    ' Shifts the remaining entries down so that the next command is at index 1.
-                    ' For example, with a count of 3, entries 2 and 3 move to 1 and 2, and slot 3
-                    ' becomes a duplicate that the ReDim below drops.
-                    For i As Integer = 1 To nb_imagemagick - 1
-                        tb_imagemagick(i) = tb_imagemagick(i + 1)
-                    Next
-
                 Else
                     MsgBox("Error : " & tb_imagemagick(1).prog)
                 End If
+
+                ' Shifts the remaining entries down so that the next command is at index 1.
+                ' For example, with a count of 3, entries 2 and 3 move to 1 and 2, and slot 3
+                ' becomes a duplicate that the ReDim below drops.
+                For i As Integer = 1 To nb_imagemagick - 1
+                    tb_imagemagick(i) = tb_imagemagick(i + 1)
+                Next
 
                 nb_imagemagick -= 1
 
@@ -151,13 +152,17 @@ Module Module1
     Public Sub Attendre_fin_processus(ByVal Nom_Processus As String)
         On Error Resume Next
         Dim tprocess() As Process
+        Dim cpt As Integer
 
         tprocess = Process.GetProcessesByName(Nom_Processus)
         If tprocess.Length > 0 Then
-            Do While tprocess.Length > 0
+            ' Au plus 50 passages de 100 ms : un processus qui ne peut être tué n'arrête pas tout
+            Do While tprocess.Length > 0 And cpt < 50
                 tprocess = Process.GetProcessesByName(Nom_Processus)
                 Call Tuer_processus(Nom_Processus)
                 Application.DoEvents()
+                Threading.Thread.Sleep(100)
+                cpt += 1
             Loop
         End If
     End Sub

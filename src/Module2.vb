@@ -166,8 +166,8 @@ Module Module2
     '********************************************************
     Public Sub Sauvegarder_Configuration_Utilisateur(ByVal fich As String)
 
-        ' Rebuilds the whole file from the current globals on every save. Any error is swallowed
-        ' and the file is left as it was.
+        ' Rebuilds the whole file from the current globals on every save. Any error is shown in a
+        ' message box and the file is left as it was.
         Try
 
             Dim xml_file As XMLFile = New XMLFile()
@@ -244,7 +244,7 @@ Module Module2
             xml_file = Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub

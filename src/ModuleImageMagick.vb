@@ -449,7 +449,7 @@ Module ModuleImageMagick
     Public Sub Image_resize_largeur(ByVal Source_path As String, ByVal W As Integer, ByVal DestinationPath As String, name_effect As String)
         Dim maValeur As String =
             """" & Source_path & """" & " -resize " & W & " """ & DestinationPath & """"
-        Image_mogrify(Source_path, _
+        Image_convert(Source_path, _
                       maValeur, _
                       DestinationPath, _
                        name_effect)
@@ -523,7 +523,7 @@ Module ModuleImageMagick
 
     Public Sub Image_size(ByVal Source_path As String, ByVal W As Integer, ByVal H As Integer, ByVal DestinationPath As String, name_effect As String)
         Dim maValeur As String =
-            """" & Source_path & """" & " -size " & W & "x" & H & " """ & DestinationPath & """"
+            """" & Source_path & """" & " -resize " & W & "x" & H & " """ & DestinationPath & """"
         Image_convert(Source_path, _
                      maValeur, _
                      DestinationPath, _
@@ -533,7 +533,7 @@ Module ModuleImageMagick
 
     Public Sub Image_size_only_largeur(ByVal Source_path As String, ByVal W As Integer, ByVal H As Integer, ByVal DestinationPath As String, name_effect As String)
         Dim maValeur As String =
-            """" & Source_path & """" & " -size " & W & "x" & H & "> """ & DestinationPath & """"
+            """" & Source_path & """" & " -resize " & W & "x" & H & "> """ & DestinationPath & """"
         Image_convert(Source_path, _
                      maValeur, _
                      DestinationPath, _
@@ -543,7 +543,7 @@ Module ModuleImageMagick
 
     Public Sub Image_size_only_enlarge(ByVal Source_path As String, ByVal W As Integer, ByVal H As Integer, ByVal DestinationPath As String, name_effect As String)
         Dim maValeur As String =
-            """" & Source_path & """" & " -size " & W & "x" & H & "^ """ & DestinationPath & """"
+            """" & Source_path & """" & " -resize " & W & "x" & H & "^ """ & DestinationPath & """"
         Image_convert(Source_path, _
                      maValeur, _
                      DestinationPath, _
@@ -744,8 +744,8 @@ Module ModuleImageMagick
                         Image_deformer(tag, W, H, Watermark_transparent, lang(6) & " - " & lang(1) & " " & taille_tag)
                     End If
 
-                    ' There is no Case Else, so for any other value this call does not write
-                    ' Watermark_tmp.
+                    ' Outside 1 to 10 no transparency step is queued, and the resized watermark
+                    ' is added as it is.
                     Select Case My.Settings.Transparence_filigrane
                         Case 1
                             Image_convert(Watermark_transparent, _
@@ -797,6 +797,8 @@ Module ModuleImageMagick
                                           """" & Watermark_transparent & """ -channel Alpha -evaluate Divide 6 """ & Watermark_tmp & """", _
                                           Watermark_tmp,
                                           lang(6) & " - " & lang(55) & " 90%")
+                        Case Else
+                            Watermark_tmp = Watermark_transparent
                     End Select
 
                 End If

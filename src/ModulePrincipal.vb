@@ -381,8 +381,12 @@ Module ModulePrincipal
                         FormPrincipal.PictureBox_image_traitement.BackgroundImage = Nothing
                         Dim largeur As Integer = FormPrincipal.PictureBox_image_traitement.Width
                         Dim hauteur As Integer = FormPrincipal.PictureBox_image_traitement.Height
-                        Dim chemin_fich As New IO.FileStream(tb_imagemagick(id).dest_image, IO.FileMode.Open)
+                        ' The file is read into memory, so it is not locked; that stream stays open
+                        ' as long as the image lives, as GDI+ needs. The previous preview is released.
+                        Dim chemin_fich As New IO.MemoryStream(IO.File.ReadAllBytes(tb_imagemagick(id).dest_image))
+                        Dim ancienne As Image = FormPrincipal.PictureBox_image_traitement.Image
                         FormPrincipal.PictureBox_image_traitement.Image = Image.FromStream(chemin_fich)
+                        If ancienne IsNot Nothing Then ancienne.Dispose()
                         ' The image is shown at native size only when it is smaller than the box
                         ' in both dimensions. With a 400x300 box, a 200x150 image is centered and
                         ' a 500x150 image is zoomed.
@@ -392,7 +396,6 @@ Module ModulePrincipal
                         Else
                             FormPrincipal.PictureBox_image_traitement.SizeMode = PictureBoxSizeMode.Zoom
                         End If
-                        chemin_fich.Dispose()
                     End If
                     FormPrincipal.Timer1.Enabled = True
                 Else
@@ -419,19 +422,22 @@ Module ModulePrincipal
     End Sub
 
     ''' <summary>
-    ''' Repeats until no process with this name is found: each pass kills every match and pumps
-    ''' messages so the form stays responsive. There is no delay between passes, and On Error Resume
-    ''' Next ignores every error.
+    ''' Repeats until no process with this name is found: each pass kills every match, pumps
+    ''' messages so the form stays responsive and waits 100 ms. It gives up after 50 passes (5 s)
+    ''' when a process cannot be killed, and On Error Resume Next ignores every error.
     ''' </summary>
     Public Sub Attendre_fin_processus(ByVal Nom_Processus As String)
         On Error Resume Next
         Dim Liste_processus() As Process
+        Dim cpt As Integer
         Liste_processus = Process.GetProcessesByName(Nom_Processus)
-        Do While Liste_processus.Length > 0
+        Do While Liste_processus.Length > 0 And cpt < 50
             Liste_processus = Process.GetProcessesByName(Nom_Processus)
             ' Every process with this name is stopped, including ones this program did not start.
             Tuer_processus(Nom_Processus)
             System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(100)
+            cpt += 1
         Loop
     End Sub
 

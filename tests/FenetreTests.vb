@@ -78,6 +78,12 @@ Public Class FenetreTests
                 Assert.True(f.TB_Filtre.Enabled)
                 Assert.Equal(New Size(300, 200), f.PictureBox_image_traitement.Image.Size)
                 Assert.Equal(New Size(400, 300), f.PictureBox_Filtre.Image.Size)
+                ' un nouvel aperçu (choix annulé) libère le filtre affiché avant lui
+                Dim ancien = f.PictureBox_Filtre.Image
+                Fenetre.Repondre(DialogResult.Cancel)
+                f.Btn_filtre.PerformClick()
+                Assert.Throws(Of ArgumentException)(Function() ancien.Width)
+                Assert.Equal(New Size(400, 300), f.PictureBox_Filtre.Image.Size)
                 f.TB_Filtre.Value = 7
                 Fenetre.Appeler(f, "TB_Filtre_Scroll", f.TB_Filtre, EventArgs.Empty)
                 Assert.Equal(7, ImagesMixer.My.Settings.Transparence_filtre)

@@ -151,6 +151,31 @@ Public Class TraitementTests
                 Assert.Equal(0, f.ListView_Traitement.VirtualListSize)
                 Assert.False(f.Timer1.Enabled)
                 Assert.Empty(Directory.GetFiles(Repertoire_out))
+                ' dossier de destination disparu et son choix annulé : la fenêtre revient au repos
+                f.CheckBox_Convert.Checked = True
+                ImagesMixer.My.Settings.OutputDir = Path.Combine(Fenetre.Dossier_neuf(), "absent")
+                Assert.Equal(1, Lancer(f, reponse:=DialogResult.Cancel))
+                Assert.True(f.Button_Select.Enabled)
+                Assert.Equal({lang(43), lang(20)}, {f.Button_Mixer.Text, f.ToolStripStatusLabel_nb.Text})
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Redimensionner_vers_une_autre_image()
+        Fenetre.Executer(
+            Sub(f)
+                Vider_file()
+                bb_imagemagick = False
+                Try
+                    Dim photo = Essais.Deux_images()(1)
+                    Dim dest = Path.Combine(Path.GetDirectoryName(photo), "petite.jpg")
+                    Image_resize_largeur(photo, 100, dest, "")
+                    Assert.Equal({"400x300", "100x75"}, {Size_Image(photo), Size_Image(dest)})
+                    Image_size(photo, 200, 150, dest, "")
+                    Assert.Equal("200x150", Size_Image(dest))
+                Finally
+                    bb_imagemagick = True
+                End Try
             End Sub)
     End Sub
 
