@@ -48,10 +48,12 @@ Public Class Form2
                 ' CST avec ImageMagick sur fichier GIF NE fonctionne PAS
                 PictureBox_Gif.SizeMode = PictureBoxSizeMode.Zoom
 
-                '' Choix de FROMSTREAM => Image libéré directement (Timer et Dispose non nécessaire !! YEAH)
-                Dim monv_FileStream As FileStream = New System.IO.FileStream(img, IO.FileMode.Open, IO.FileAccess.Read)
+                '' Choix de FROMSTREAM => fichier libéré directement : il est lu en mémoire, et ce flux reste ouvert
+                '' tant que l'image (GIF animé compris) est affichée. L'image précédente est libérée une fois remplacée.
+                Dim monv_FileStream As MemoryStream = New MemoryStream(File.ReadAllBytes(img))
+                Dim ancienne As Image = PictureBox_Gif.Image
                 PictureBox_Gif.Image = Image.FromStream(monv_FileStream)
-                monv_FileStream.Dispose()
+                If ancienne IsNot Nothing Then ancienne.Dispose()
 
             Else
                 Me.Text = "ImagesMixer - ( " & lang(39) & " )"
@@ -82,8 +84,11 @@ Public Class Form2
 
                 PictureBox_Gif.SizeMode = PictureBoxSizeMode.Zoom
 
-                ' Image.FromFile keeps the file locked until this image is disposed.
+                ' Image.FromFile keeps the file locked until this image is disposed; the previous
+                ' image is released once replaced.
+                Dim ancienne As Image = PictureBox_Gif.Image
                 PictureBox_Gif.Image = Image.FromFile(img)
+                If ancienne IsNot Nothing Then ancienne.Dispose()
 
             Else
                 Me.Text = "ImagesMixer - ( " & lang(39) & " )"

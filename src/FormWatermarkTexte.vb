@@ -34,7 +34,7 @@ Public Class FormWatermarkTexte
         'Sauvegarde du paramétrage
         With My.Settings
             ' The text also names the thumbnail file: text "Logo" with mode 2 gives
-            ' Repertoire_logo & "Logo2.png".
+            ' Repertoire_logo & "Logo2.png", and "a/b" gives "a_b2.png" (Nom_fichier_valide).
             .Filigrane_Texte = TextBox_watermark.Text
             .b_filigrane45 = False
             ' With nothing selected this is -1, which matches no case below.
@@ -63,7 +63,7 @@ Public Class FormWatermarkTexte
             Create_image(Repertoire_logo, Repertoire_tmp, My.Settings.Filigrane_Texte, "Arial", .Filigrane_Texte_mode, p_couleur)
 
             'Affichage du watermark
-            FormPrincipal.Afficher_Miniature_filigrane(Repertoire_logo & My.Settings.Filigrane_Texte & .Filigrane_Texte_mode & ".png")
+            FormPrincipal.Afficher_Miniature_filigrane(Repertoire_logo & Nom_fichier_valide(My.Settings.Filigrane_Texte) & .Filigrane_Texte_mode & ".png")
 
         End With
 

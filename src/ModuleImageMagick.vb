@@ -912,9 +912,9 @@ Module ModuleImageMagick
             End Select
 
             ' The target is Dir_logo & tag & choix & ".png", so tag "Logo" with choix 1 gives
-            ' "Logo1.png", overwritten if present. Dir_logo and Dir_temp must end with a
-            ' separator.
-            If File.Exists(Dir_temp & w_fontname) Then File.Copy(Dir_temp & w_fontname, Dir_logo & tag & choix & ".png", True)
+            ' "Logo1.png", overwritten if present; a character not allowed in a file name becomes
+            ' "_" ("a/b" gives "a_b1.png"). Dir_logo and Dir_temp must end with a separator.
+            If File.Exists(Dir_temp & w_fontname) Then File.Copy(Dir_temp & w_fontname, Dir_logo & Nom_fichier_valide(tag) & choix & ".png", True)
 
 
         Catch ex As Exception
@@ -923,5 +923,15 @@ Module ModuleImageMagick
 
     End Sub
 
+    ''' <summary>
+    ''' Le texte d'un filigrane nomme aussi son fichier : chaque caractère interdit dans un nom de
+    ''' fichier y devient "_", et le fichier reste dans son dossier.
+    ''' </summary>
+    Public Function Nom_fichier_valide(ByVal texte As String) As String
+        For Each c As Char In Path.GetInvalidFileNameChars()
+            texte = texte.Replace(c, "_"c)
+        Next
+        Return texte
+    End Function
 
 End Module

@@ -224,6 +224,14 @@ Public Class FenetreTests
                 Assert.True(File.Exists(logo))
                 Assert.Equal(logo, ImagesMixer.My.Settings.img_Logo)
                 Assert.True(f.TB_Opacity.Enabled)
+                ' un caractère interdit dans un nom de fichier devient "_" : le logo reste dans Logo
+                f.Menu_options_filigrane_texte.PerformClick()
+                t = ImagesMixer.My.MyProject.Forms.FormWatermarkTexte
+                t.ComboBox_mode.SelectedIndex = 2
+                t.TextBox_watermark.Text = "Eric/2026"
+                Fenetre.Repondre(DialogResult.OK)
+                t.Button_valider.PerformClick()
+                Assert.Equal(Path.Combine(Repertoire_logo, "Eric_20262.png"), ImagesMixer.My.Settings.img_Logo)
             End Sub)
     End Sub
 
