@@ -2,8 +2,6 @@ Imports System.IO 'Enumeration , Stream , MemoryStream...
 Imports System.Drawing.Graphics
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
-Imports ImgLib = ImagesMixer.ModuleImageLib
-Imports MagCk = ImagesMixer.ModuleImageMagick
 
 Partial Public Class FormPrincipal
     Inherits System.Windows.Forms.Form
@@ -563,7 +561,7 @@ Partial Public Class FormPrincipal
         If File.Exists(img_source) Then
             ' "0x0" is kept when the file is missing, and it is returned as the signal that no
             ' size is known.
-            img_r = MagCk.Size_Image(img_source)
+            img_r = ModuleImageMagick.Size_Image(img_source)
         End If
 
         ' 2 Calcul proportionnel à la taille dispo
