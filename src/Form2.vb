@@ -50,9 +50,9 @@ Public Class Form2
 
                 '' Choix de FROMSTREAM => fichier libéré directement : il est lu en mémoire, et ce flux reste ouvert
                 '' tant que l'image (GIF animé compris) est affichée. L'image précédente est libérée une fois remplacée.
-                Dim monv_FileStream As MemoryStream = New MemoryStream(File.ReadAllBytes(img))
+                Dim stream As MemoryStream = New MemoryStream(File.ReadAllBytes(img))
                 Dim ancienne As Image = PictureBox_Gif.Image
-                PictureBox_Gif.Image = Image.FromStream(monv_FileStream)
+                PictureBox_Gif.Image = Image.FromStream(stream)
                 If ancienne IsNot Nothing Then ancienne.Dispose()
 
             Else

@@ -417,7 +417,7 @@ Partial Public Class FormPrincipal
         Afficher_Premiere_Image_et_Filtre()
     End Sub
 
-    Private Sub Choisir_fitre()
+    Private Sub Choisir_filtre()
         Try
             With OFD
                 .Title = "ImagesMixer"
@@ -450,7 +450,7 @@ Partial Public Class FormPrincipal
     End Sub
 
     Private Sub Btn_filtre_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_filtre.Click
-        Choisir_fitre()
+        Choisir_filtre()
         ' The preview is refreshed again even when the dialog was cancelled.
         Afficher_Premiere_Image_et_Filtre()
     End Sub

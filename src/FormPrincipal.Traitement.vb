@@ -26,7 +26,7 @@ Partial Public Class FormPrincipal
             Dim i As Integer
             Dim s_n_anim_gif As String
             Dim b_filigrane As Boolean = True
-            Dim b_give As Boolean = True
+            Dim b_resize_filtre As Boolean = True
             Dim b_anim_repage As Boolean = False
             Dim b_Anim_Redim As Boolean = False
 
@@ -270,12 +270,12 @@ Partial Public Class FormPrincipal
                             ' on creer un filtre si necessaire
                             If My.Settings.b_filtre And TB_Filtre.Enabled = True Then
                                 b_existimage = True
-                                ' The first image is always called with b_give True. After that it
-                                ' takes b_Anim_Redim, which is True only when the source sizes
-                                ' differ. In GIF mode b_Anim_Redim is always False, so only the
-                                ' first frame gets True.
-                                ModuleImageMagick.Filtre_image(b_give, Taille_redim, My.Settings.img_Filtre, img_append_dest)
-                                b_give = b_Anim_Redim
+                                ' The first image is always called with b_resize_filtre True. After
+                                ' that it takes b_Anim_Redim, which is True only when the source
+                                ' sizes differ. In GIF mode b_Anim_Redim is always False, so only
+                                ' the first frame gets True.
+                                ModuleImageMagick.Filtre_image(b_resize_filtre, Taille_redim, My.Settings.img_Filtre, img_append_dest)
+                                b_resize_filtre = b_Anim_Redim
                                 Lib_file_convert = img_append_dest
                             End If
                             If b_stop = True Then

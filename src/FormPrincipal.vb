@@ -7,7 +7,7 @@ Partial Public Class FormPrincipal
 
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormPrincipal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim _langue As String
 
@@ -150,7 +150,7 @@ Partial Public Class FormPrincipal
     Private Sub FormPrincipal_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
     End Sub
 
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FormPrincipal_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' The counter is saved before Quitter, so it still advances when nothing else is stored.
         My.Settings.Nb_Don += 1
         My.Settings.Save()
@@ -311,7 +311,7 @@ Partial Public Class FormPrincipal
 
     Private Sub Menu_Fichier_Filtre_Click(sender As Object, e As EventArgs) Handles Menu_Fichier_Filtre.Click
 
-        Choisir_fitre()
+        Choisir_filtre()
         Afficher_Premiere_Image_et_Filtre()
 
     End Sub

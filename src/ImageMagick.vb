@@ -502,8 +502,8 @@ Module ImageMagick
 
     Public Sub Rotate_image(ByVal Source_path As String)
         Try
-            Dim rotate_angel As String
-            rotate_angel = "-rotate -" & "45"
+            Dim rotate_angle As String
+            rotate_angle = "-rotate -" & "45"
             ' Output goes to a Watermark folder under the output directory, named after the source
             ' with _45.png, and its path is left in img_Logo_45. Rotating by -45 turns the picture
             ' counter-clockwise and grows the canvas, and the new corners are transparent.
@@ -511,7 +511,7 @@ Module ImageMagick
             Creation_repertoire(IO.Path.GetDirectoryName(img_Logo_45))
 
             image_convert("""" & Source_path & """ " & _
-                          "-depth 8 -background transparent " & rotate_angel & " """ & img_Logo_45 & """")
+                          "-depth 8 -background transparent " & rotate_angle & " """ & img_Logo_45 & """")
         Catch exp As Exception
             MsgBox(exp.Message)
         End Try

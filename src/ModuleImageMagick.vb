@@ -80,7 +80,7 @@ Module ModuleImageMagick
     End Function
 
     'designate an event handler
-    Private Sub OnRetriveVirtualItem(ByVal sender As Object, ByVal e As RetrieveVirtualItemEventArgs)
+    Private Sub OnRetrieveVirtualItem(ByVal sender As Object, ByVal e As RetrieveVirtualItemEventArgs)
         Try
             Dim itm As ListViewItem
             ' The order of these strings must match the columns added in Lv_colonnes. The second
@@ -112,7 +112,7 @@ Module ModuleImageMagick
                 ' two calls should stay paired or each row is built more than once per request.
                 ' add retrieve virtual event (before the size, which may already ask for rows)
                 AddHandler Lv.RetrieveVirtualItem, _
-                AddressOf OnRetriveVirtualItem
+                AddressOf OnRetrieveVirtualItem
                 Lv.VirtualMode = True
                 ' Length - 1 leaves out the empty trailing slot that Memoriser_traitement always
                 ' keeps. With 3 queued commands the array holds 4 elements and the list shows 3
@@ -132,7 +132,7 @@ Module ModuleImageMagick
     ''' </summary>
     Public Sub Clear_Lv_Afficher(ByRef lv As ListView)
         RemoveHandler lv.RetrieveVirtualItem, _
-                AddressOf OnRetriveVirtualItem
+                AddressOf OnRetrieveVirtualItem
     End Sub
 
     ''' <summary>
@@ -872,7 +872,7 @@ Module ModuleImageMagick
             Dim DimY As Integer = 80
             Dim DimX, fonty As Integer
 
-            Dim w_fontname As String = "Watermark_text.png"
+            Dim w_filename As String = "Watermark_text.png"
 
             Select Case choix
 
@@ -889,8 +889,8 @@ Module ModuleImageMagick
                     ' then uses it as the alpha of the grey text, and -trim cuts away the empty
                     ' border.
                     Exec_ImageMagick_filigrane("convert.exe", "-size " & DimX & "x" & fonty & " xc:black -font " & select_font & " -pointsize " & DimY & " -gravity center -draw ""fill white  text  1,1  '" & tag & "' text  0,0  '" & tag & "' fill black  text -1,-1 '" & tag & "'"" +matte """ & Dir_temp & "Watermark_mask.png""")
-                    Exec_ImageMagick_filigrane("composite.exe", "-compose CopyOpacity """ & Dir_temp & "Watermark_mask.png"" """ & Dir_temp & "Watermark_fgnd.png"" """ & Dir_temp & w_fontname & """")
-                    Exec_ImageMagick_filigrane("mogrify.exe", "-trim +repage """ & Dir_temp & w_fontname & """")
+                    Exec_ImageMagick_filigrane("composite.exe", "-compose CopyOpacity """ & Dir_temp & "Watermark_mask.png"" """ & Dir_temp & "Watermark_fgnd.png"" """ & Dir_temp & w_filename & """")
+                    Exec_ImageMagick_filigrane("mogrify.exe", "-trim +repage """ & Dir_temp & w_filename & """")
 
                 Case 1
                     ' Width is half the point size per character plus 90, so a 5-character tag
@@ -900,21 +900,21 @@ Module ModuleImageMagick
 
                     Exec_ImageMagick_filigrane("convert.exe", "-size " & DimX & "x" & fonty & " xc:transparent -font " & select_font & " -pointsize " & DimY &
                                            " -draw ""text " & DimY / 2 & "," & CInt(DimY * 3 / 4) & " '" & tag & "'"" -channel RGBA -blur 0x6 -fill xc:transparent -stroke black -draw ""text " & DimY / 2 & "," & CInt(DimY * 3 / 4) & " '" & tag & "'"" """ & Dir_temp &
-                                               w_fontname & """")
+                                               w_filename & """")
                 Case Else
                     DimX = (tag.Length * CInt(DimY / 2)) + DimY + 10
                     fonty = DimY
 
                     Exec_ImageMagick_filigrane("convert.exe", "-size " & DimX & "x" & fonty & " xc:transparent -font " & select_font & " -pointsize " & DimY &
                                            " -draw ""text " & DimY / 2 & "," & CInt(DimY * 3 / 4) & " '" & tag & "'"" -channel RGBA -blur 0x6 -fill " & couleur & " -stroke black -draw ""text " & DimY / 2 & "," & CInt(DimY * 3 / 4) & " '" & tag & "'"" """ & Dir_temp &
-                                               w_fontname & """")
+                                               w_filename & """")
 
             End Select
 
             ' The target is Dir_logo & tag & choix & ".png", so tag "Logo" with choix 1 gives
             ' "Logo1.png", overwritten if present; a character not allowed in a file name becomes
             ' "_" ("a/b" gives "a_b1.png"). Dir_logo and Dir_temp must end with a separator.
-            If File.Exists(Dir_temp & w_fontname) Then File.Copy(Dir_temp & w_fontname, Dir_logo & Nom_fichier_valide(tag) & choix & ".png", True)
+            If File.Exists(Dir_temp & w_filename) Then File.Copy(Dir_temp & w_filename, Dir_logo & Nom_fichier_valide(tag) & choix & ".png", True)
 
 
         Catch ex As Exception

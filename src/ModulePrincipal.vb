@@ -300,9 +300,9 @@ Module ModulePrincipal
     ''' False.
     ''' </summary>
     Function Extention_OK(ByVal ipath As String) As Boolean
-        Dim madir As String = IO.Path.GetExtension(ipath)
-        madir = LCase(madir)
-        Select Case madir
+        Dim ext As String = IO.Path.GetExtension(ipath)
+        ext = LCase(ext)
+        Select Case ext
             Case ".bmp"
                 Return True
             Case ".gif"
@@ -383,9 +383,9 @@ Module ModulePrincipal
                         Dim hauteur As Integer = FormPrincipal.PictureBox_image_traitement.Height
                         ' The file is read into memory, so it is not locked; that stream stays open
                         ' as long as the image lives, as GDI+ needs. The previous preview is released.
-                        Dim chemin_fich As New IO.MemoryStream(IO.File.ReadAllBytes(tb_imagemagick(id).dest_image))
+                        Dim stream As New IO.MemoryStream(IO.File.ReadAllBytes(tb_imagemagick(id).dest_image))
                         Dim ancienne As Image = FormPrincipal.PictureBox_image_traitement.Image
-                        FormPrincipal.PictureBox_image_traitement.Image = Image.FromStream(chemin_fich)
+                        FormPrincipal.PictureBox_image_traitement.Image = Image.FromStream(stream)
                         If ancienne IsNot Nothing Then ancienne.Dispose()
                         ' The image is shown at native size only when it is smaller than the box
                         ' in both dimensions. With a 400x300 box, a 200x150 image is centered and
