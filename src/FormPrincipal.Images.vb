@@ -133,13 +133,9 @@ Partial Public Class FormPrincipal
             Label_Nb_Fich.Text = lang(40) & Nb_ipath
             ReDim Ipath(Nb_ipath)
 
-            Dim Fichier(Nb_ipath) As String
-
-            Fichier = fichiers
-
-            For i = 0 To Fichier.Length - 1
-                If Extention_OK(Fichier(i)) Then
-                    Ipath(Nb_ipath) = Fichier(i)   'add itme in array
+            For i = 0 To fichiers.Length - 1
+                If Extention_OK(fichiers(i)) Then
+                    Ipath(Nb_ipath) = fichiers(i)   'add itme in array
                     Nb_ipath = Nb_ipath + 1    ' nombre totalitem
                     ReDim Preserve Ipath(Nb_ipath)   ' redim array
                 End If
@@ -576,9 +572,9 @@ Partial Public Class FormPrincipal
                 img_h = CInt(img_wh(1))
                 ' The height keeps the source ratio: 4000x3000 with a chosen width of 800 gives a
                 ' ratio of 0.75 and returns "800x600".
-                img_dl = Val(img_h) / Val(img_w)
+                img_dl = img_h / img_w
 
-                img_r = Convert.ToInt32(NumericUpDown_Redim.Value) & "x" & CInt((Convert.ToDouble(NumericUpDown_Redim.Value) * img_dl))
+                img_r = Convert.ToInt32(NumericUpDown_Redim.Value) & "x" & CInt(NumericUpDown_Redim.Value * img_dl)
                 Return img_r
             Catch ex As Exception
                 ' If parsing fails before the new size is built, the source size read above is

@@ -171,8 +171,7 @@ Partial Public Class FormPrincipal
                             ' on converti l'image si necessaire
                             If My.Settings.b_convertir = True Then
                                 b_existimage = True
-                                Dim Ext_lang As Integer = My.Settings.cmb_convertir
-                                Select Case Ext_lang
+                                Select Case My.Settings.cmb_convertir
                                     Case 0
                                         ext_img_convert = ".bmp"
                                     Case 1
@@ -223,8 +222,7 @@ Partial Public Class FormPrincipal
                             ' on creer un effet si necessaire
                             If My.Settings.b_effect = True Then
                                 b_existimage = True
-                                Dim Effect_lang As Integer = My.Settings.cmb_effect
-                                Select Case Effect_lang
+                                Select Case My.Settings.cmb_effect
                                     Case 0
                                         ModuleImageMagick.Monochrome_image(Lib_file_convert, img_append_dest, lang(41) & " - " & Lang_Effect(0) & " " & Taille_redim)
                                     Case 1
