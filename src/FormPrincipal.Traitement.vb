@@ -422,13 +422,13 @@ Partial Public Class FormPrincipal
         Try
             ' This runs even when the dialog was cancelled, opening the folder already in the
             ' settings. Errors are ignored.
-            If Directory.Exists(Good_DIR(Good_DIR(My.Settings.OutputDir))) Then
-                Dim di As New Process
-                di.StartInfo.FileName = Good_DIR(Good_DIR(My.Settings.OutputDir))
+            If Directory.Exists(Good_DIR(My.Settings.OutputDir)) Then
+                Dim newProcess As New Process
+                newProcess.StartInfo.FileName = Good_DIR(My.Settings.OutputDir)
                 ' With a folder path as FileName, the shell opens the folder in Explorer. Close
                 ' only releases the handle.
-                di.Start()
-                di.Close()
+                newProcess.Start()
+                newProcess.Close()
             End If
         Catch ex As Exception
         End Try
